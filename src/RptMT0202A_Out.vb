@@ -613,7 +613,7 @@ Public Class RptMT0202A_Out
                             End If
                             dtbTitle.Rows.Add(dtb検索データ)
                         End If
-                        If .gudt項目Data(i).mintFlag = 10 Or .gudt項目Data(i).mintFlag = 10 Then
+                        If .gudt項目Data(i).mintFlag = 10 Or .gudt項目Data(i).mintFlag = 11 Then
                             intJ = intJ + 1
                             dtb検索データ = dtbTitle.NewRow
                             dtb検索データ.Item("POSY") = .gudt項目Data(i).mintPosY
