@@ -31,18 +31,20 @@ Public Class frmプリント範囲
         For i As Integer = 1 To 23
             Dim lblName As Label = If(i = 2, lbl年月, New Label)
             Dim lblKara As New Label With {.Text = "～"}
+            Dim txtFrom As TextBox = txtBoxes(i * 2 - 2)
+            Dim txtTo As TextBox = txtBoxes(i * 2 - 1)
             Dim intY As Integer = gudt項目Data(i).mintPosY
             Dim blnShow As Boolean = (gudt項目Data(i).mintFlag = 1)
             lblName.Text = gudt項目Data(i).mstrName
             lblName.SetBounds(10, intY, 120, 20)
-            txtBoxes(i * 2 - 2).SetBounds(140, intY, 120, 20)
+            txtFrom.SetBounds(140, intY, 120, 20)
             lblKara.SetBounds(265, intY, 20, 20)
-            txtBoxes(i * 2 - 1).SetBounds(290, intY, 120, 20)
+            txtTo.SetBounds(290, intY, 120, 20)
             lblName.Visible = blnShow
-            txtBoxes(i * 2 - 2).Visible = blnShow
+            txtFrom.Visible = blnShow
             lblKara.Visible = blnShow AndAlso gudt項目Data(i).mintToTxtFlag = 1
-            txtBoxes(i * 2 - 1).Visible = lblKara.Visible
-            Me.Controls.AddRange(New Control() {lblName, txtBoxes(i * 2 - 2), lblKara, txtBoxes(i * 2 - 1)})
+            txtTo.Visible = lblKara.Visible
+            Me.Controls.AddRange(New Control() {lblName, txtFrom, lblKara, txtTo})
             If blnShow Then intBottom = Math.Max(intBottom, intY + 30)
         Next
 

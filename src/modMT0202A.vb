@@ -76,10 +76,11 @@ Public Module modMT0202A
         mdicIni = New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         For Each strLine As String In IO.File.ReadAllLines(strIniPath, Text.Encoding.UTF8)
             strLine = Trim(strLine)
+            Dim intEq As Integer = InStr(strLine, "=")
             If strLine.StartsWith("[") AndAlso strLine.EndsWith("]") Then
                 strSection = Mid(strLine, 2, Len(strLine) - 2)
-            ElseIf InStr(strLine, "=") > 1 AndAlso Not strLine.StartsWith(";") Then
-                mdicIni(strSection & vbTab & Trim(Left(strLine, InStr(strLine, "=") - 1))) = Trim(Mid(strLine, InStr(strLine, "=") + 1))
+            ElseIf intEq > 1 AndAlso Not strLine.StartsWith(";") Then
+                mdicIni(strSection & vbTab & Trim(Left(strLine, intEq - 1))) = Trim(Mid(strLine, intEq + 1))
             End If
         Next
 

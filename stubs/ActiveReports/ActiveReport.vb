@@ -17,6 +17,9 @@ Public Class ActiveReport
     Private msngPaperHeight As Single
     Private msngMargin As Single
     Private mPage As Page
+    Private mPageHeader As PageHeader
+    Private mGroupHeader As GroupHeader
+    Private mPageFooter As PageFooter
     Private msngUsed As Single
     Private ReadOnly mdicSums As New Dictionary(Of TextBox, Double)
 
@@ -59,25 +62,28 @@ Public Class ActiveReport
     Public Sub Run()
         RaiseEvent DataInitialize(Me, EventArgs.Empty)
         Bind()
-        Dim header = Sections.OfType(Of GroupHeader).First
+        mPageHeader = Sections.OfType(Of PageHeader).First
+        mGroupHeader = Sections.OfType(Of GroupHeader).First
+        mPageFooter = Sections.OfType(Of PageFooter).First
         Dim footer = Sections.OfType(Of GroupFooter).First
         Dim detail = Sections.OfType(Of Detail).First
+        Dim subTotals = Sections.SelectMany(Function(s) s.Controls).OfType(Of TextBox).Where(Function(t) t.SummaryType = SummaryType.SubTotal).ToList
         Dim key As Object = Nothing
         Dim blnFirst As Boolean = True
         Do
             Dim e As New FetchEventArgs
             RaiseEvent FetchData(Me, e)
             If e.EOF Then Exit Do
-            Dim newKey = Fields(header.DataField).Value
+            Dim newKey = Fields(mGroupHeader.DataField).Value
             Dim blnNewGroup = blnFirst OrElse Not Object.Equals(newKey, key)
             If blnNewGroup AndAlso Not blnFirst Then PrintSection(footer)
             Bind()
             If blnNewGroup Then
-                If header.NewPage = NewPage.Before AndAlso Not blnFirst Then EndPage()
+                If mGroupHeader.NewPage = NewPage.Before AndAlso Not blnFirst Then EndPage()
                 mdicSums.Clear()
-                PrintSection(header)
+                PrintSection(mGroupHeader)
             End If
-            For Each c In Sections.SelectMany(Function(s) s.Controls).OfType(Of TextBox).Where(Function(t) t.SummaryType = SummaryType.SubTotal)
+            For Each c In subTotals
                 Dim value = Fields(c.DataField).Value
                 mdicSums(c) = If(mdicSums.ContainsKey(c), mdicSums(c), 0) + If(IsNumeric(value), CDbl(value), 0)
             Next
@@ -115,24 +121,22 @@ Public Class ActiveReport
         mPage = New Page With {.Number = Document.Pages.Count + 1}
         Document.Pages.Add(mPage)
         msngUsed = 0
-        PrintSection(Sections.OfType(Of PageHeader).First)
+        PrintSection(mPageHeader)
     End Sub
 
     Private Sub EndPage()
         If mPage Is Nothing Then Exit Sub
-        PrintSection(Sections.OfType(Of PageFooter).First)
+        PrintSection(mPageFooter)
         mPage = Nothing
     End Sub
 
     Private Sub PrintSection(ByVal s As Section)
         If mPage Is Nothing Then StartPage()
-        Dim pageFooter = Sections.OfType(Of PageFooter).First
-        If TypeOf s IsNot PageHeader AndAlso TypeOf s IsNot PageFooter AndAlso
-           msngUsed + s.Height > msngPaperHeight - 2 * msngMargin - pageFooter.Height Then
+        If s IsNot mPageHeader AndAlso s IsNot mPageFooter AndAlso
+           msngUsed + s.Height > msngPaperHeight - 2 * msngMargin - mPageFooter.Height Then
             EndPage()
             StartPage()
-            Dim header = Sections.OfType(Of GroupHeader).First
-            If s IsNot header AndAlso header.RepeatStyle = RepeatStyle.OnPage Then PrintSection(header)
+            If s IsNot mGroupHeader AndAlso mGroupHeader.RepeatStyle = RepeatStyle.OnPage Then PrintSection(mGroupHeader)
         End If
         s.OnFormat()
         Dim printed As New PrintedSection With {
