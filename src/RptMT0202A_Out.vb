@@ -216,10 +216,6 @@ Public Class RptMT0202A_Out
     End Sub
 
     Private Sub RptMt0202_Out2_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles MyBase.FetchData
-        Dim mintColMax As Integer = gDBTableM.Columns.Count
-        Dim mintData As Integer = 0
-
-
         ' mintI starts at 0 and this class never resets it. An empty table ends the data on the
         ' first call, and one report instance walks gDBTableM only once.
         If mintI > mintDitailMax - 1 Then
@@ -227,7 +223,7 @@ Public Class RptMT0202A_Out
             Exit Sub
         End If
 
-        With gDBTableM.Rows()(mintI)
+        With gDBTableM.Rows(mintI)
             'Print文
             Me.Fields("TENPOCD").Value = Format(.Item("TENPO"), "#####0")
             Me.Fields("TENPONM").Value = FncTenpo_Nm_Get(.Item("TENPO"))
@@ -426,7 +422,6 @@ Public Class RptMT0202A_Out
 
         Dim dtbTitleSort As New DataTable
 
-        Dim strsql As String = " POSY "
         Dim intJ As Integer       '検索データ設定数
 
         '明細項目Type :ITEM_HEADER　Posy順設定　
@@ -445,7 +440,7 @@ Public Class RptMT0202A_Out
         dtbDataTableSort = dtbTitleSort.Clone
         ' The view is sorted ascending on POSY, the vertical position of each condition on the
         ' range screen.
-        dvData.Sort = strsql
+        dvData.Sort = " POSY "
 
         For Each objDRV As DataRowView In dvData
             dtbDataTableSort.ImportRow(objDRV.Row)
