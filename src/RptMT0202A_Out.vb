@@ -13,7 +13,7 @@ Public Class RptMT0202A_Out
     ''' Alternate-shading counter. Detail_Format advances it and GrpFTENPO_Format resets it to 0, so
     ''' each store group starts on a white row.
     ''' </summary>
-    Private i As Integer = 0
+    Private mintGroupRow As Integer = 0
     Private mintGyo As Integer
     Private mintDataMax As Integer   'レポートデータMAX数
     ''' <summary>
@@ -295,12 +295,12 @@ Public Class RptMT0202A_Out
         Me.Detail.AddBookmark("(" & lblTENPOCD.Text & ")" & lblTENPONM.Text & ")")
         ' Even positions within a group print white and odd ones WhiteSmoke. Rows 0, 2 and 4 are
         ' white; rows 1 and 3 are shaded.
-        If i Mod 2 = 0 Then
+        If mintGroupRow Mod 2 = 0 Then
             Me.Detail.BackColor = Color.White
         Else
             Me.Detail.BackColor = Color.WhiteSmoke
         End If
-        i += 1
+        mintGroupRow += 1
     End Sub
 
     Public Sub New()
@@ -415,7 +415,7 @@ Public Class RptMT0202A_Out
 
     Private Sub GrpFTENPO_Format(ByVal sender As Object, ByVal e As System.EventArgs) Handles GrpFTENPO.Format
         ' The counter resets at each store footer, so the next group's first row is white.
-        i = 0
+        mintGroupRow = 0
     End Sub
 
     Private Sub sub検索条件設定処理()
@@ -577,8 +577,6 @@ Public Class RptMT0202A_Out
 
     Private Sub Sub検索条件格納(ByRef dtbTitle As DataTable, ByRef intJ As Integer)   ' KEY項目格納
         Dim dtb検索データ As DataRow
-        ' This local i hides the class field i, so building the condition table does not disturb
-        ' the shading counter that Detail_Format uses.
         Dim i As Integer
 
         ' Each index from 1 to 23 maps to one condition on gFrmプリント範囲. intJ rises once for every
