@@ -21,7 +21,7 @@ Public Class RptMT0202A_Out
     ''' already hold every line before New runs. Rows added afterwards are never fetched, and this
     ''' count is also the progress-bar maximum set in DataInitialize.
     ''' </summary>
-    Private mintDitailMax As Integer = gDBTableM.Rows.Count()
+    Private mintDetailMax As Integer = gDBTableM.Rows.Count()
     Private mintMaxPage As Integer
     Private mintPage As Integer
     Private mbln1LinePrint As Boolean
@@ -212,13 +212,13 @@ Public Class RptMT0202A_Out
 
         ' The progress-bar maximum is the detail row count captured when the object was
         ' constructed.
-        gcntFP.mcntFPintPbar(0) = mintDitailMax
+        gcntFP.mcntFPintPbar(0) = mintDetailMax
     End Sub
 
     Private Sub RptMt0202_Out2_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles MyBase.FetchData
         ' mintI starts at 0 and this class never resets it. An empty table ends the data on the
         ' first call, and one report instance walks gDBTableM only once.
-        If mintI > mintDitailMax - 1 Then
+        If mintI > mintDetailMax - 1 Then
             eArgs.EOF = True
             Exit Sub
         End If
@@ -425,7 +425,7 @@ Public Class RptMT0202A_Out
         Dim intJ As Integer       '検索データ設定数
 
         '明細項目Type :ITEM_HEADER　Posy順設定　
-        Call subdtbTilet_New_Set(dtbTitleSort)
+        Call subdtbTitle_New_Set(dtbTitleSort)
 
         intJ = -1
         Call Sub検索条件格納(dtbTitleSort, intJ)
@@ -553,7 +553,7 @@ Public Class RptMT0202A_Out
         Me.lblH14.Text = gudt帳票ヘッダー項目Data(li_n).mstrHeaderNm14
     End Sub
 
-    Private Sub subdtbTilet_New_Set(ByRef dtbtitle As DataTable) '検索条件Set
+    Private Sub subdtbTitle_New_Set(ByRef dtbtitle As DataTable) '検索条件Set
 
         ' Columns are added without checking, so the table passed in must not already have these
         ' columns. DataTable raises an error on a duplicate column name.
