@@ -130,7 +130,7 @@ Public Class RptMT0202A_Out
     Private Line2 As DataDynamics.ActiveReports.Line
 
 
-    Private Sub RptMt0202_Out_DataInitialize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.DataInitialize
+    Private Sub RptMT0202A_Out_DataInitialize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.DataInitialize
 
         ' With gintIniTotalPage = 1, txtTotalPage becomes a running count over the whole report,
         ' and txtPage and Label5 are hidden. Label6 is moved to 9.66.
@@ -215,7 +215,7 @@ Public Class RptMT0202A_Out
         gcntFP.mcntFPintPbar(0) = mintDetailMax
     End Sub
 
-    Private Sub RptMt0202_Out2_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles MyBase.FetchData
+    Private Sub RptMT0202A_Out_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles MyBase.FetchData
         ' mintI starts at 0 and this class never resets it. An empty table ends the data on the
         ' first call, and one report instance walks gDBTableM only once.
         If mintI > mintDetailMax - 1 Then
